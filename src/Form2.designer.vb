@@ -66,7 +66,7 @@ Partial Class Form2
         Me.DataGridView1.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.RowHeadersVisible = False
-        Me.DataGridView1.RowTemplate.Height = 16
+        Me.DataGridView1.RowTemplate.Height = 18
         Me.DataGridView1.ShowCellToolTips = False
         Me.DataGridView1.Size = New System.Drawing.Size(776, 108)
         Me.DataGridView1.TabIndex = 0
