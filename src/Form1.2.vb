@@ -164,7 +164,8 @@ Partial Public Class Form1
         Else
             Call Check()
             switch = False
-            Call ShowResult()
+            ' Check fills dt5, which ShowResult needs, only when it could open the logbook.
+            If dt5.Rows.Count > 0 Then Call ShowResult()
         End If
     End Sub
     ''' <summary>
