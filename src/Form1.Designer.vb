@@ -140,78 +140,91 @@ Partial Class Form1
         '
         Me.Column1.HeaderText = ""
         Me.Column1.Name = "Column1"
+        Me.Column1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column1.Width = 90
         '
         'Column2
         '
         Me.Column2.HeaderText = "160m"
         Me.Column2.Name = "Column2"
+        Me.Column2.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column2.Width = 52
         '
         'Column3
         '
         Me.Column3.HeaderText = "80m"
         Me.Column3.Name = "Column3"
+        Me.Column3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column3.Width = 52
         '
         'Column4
         '
         Me.Column4.HeaderText = "40m"
         Me.Column4.Name = "Column4"
+        Me.Column4.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column4.Width = 52
         '
         'Column5
         '
         Me.Column5.HeaderText = "30m"
         Me.Column5.Name = "Column5"
+        Me.Column5.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column5.Width = 52
         '
         'Column6
         '
         Me.Column6.HeaderText = "20m"
         Me.Column6.Name = "Column6"
+        Me.Column6.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column6.Width = 52
         '
         'Column7
         '
         Me.Column7.HeaderText = "17m"
         Me.Column7.Name = "Column7"
+        Me.Column7.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column7.Width = 52
         '
         'Column8
         '
         Me.Column8.HeaderText = "15m"
         Me.Column8.Name = "Column8"
+        Me.Column8.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column8.Width = 52
         '
         'Column9
         '
         Me.Column9.HeaderText = "12m"
         Me.Column9.Name = "Column9"
+        Me.Column9.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column9.Width = 52
         '
         'Column10
         '
         Me.Column10.HeaderText = "10m"
         Me.Column10.Name = "Column10"
+        Me.Column10.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column10.Width = 52
         '
         'Column11
         '
         Me.Column11.HeaderText = "6m"
         Me.Column11.Name = "Column11"
+        Me.Column11.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column11.Width = 52
         '
         'Column12
         '
         Me.Column12.HeaderText = "+"
         Me.Column12.Name = "Column12"
+        Me.Column12.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column12.Width = 52
         '
         'Column44
         '
         Me.Column44.HeaderText = "Total"
         Me.Column44.Name = "Column44"
+        Me.Column44.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column44.Width = 60
         '
         'DataGridView2
@@ -386,54 +399,63 @@ Partial Class Form1
         '
         Me.Column50.HeaderText = "Year"
         Me.Column50.Name = "Column50"
+        Me.Column50.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.Column50.Width = 50
         '
         'Column51
         '
         Me.Column51.HeaderText = "CW"
         Me.Column51.Name = "Column51"
+        Me.Column51.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.Column51.Width = 52
         '
         'Column52
         '
         Me.Column52.HeaderText = "FT4"
         Me.Column52.Name = "Column52"
+        Me.Column52.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.Column52.Width = 52
         '
         'Column53
         '
         Me.Column53.HeaderText = "FT8"
         Me.Column53.Name = "Column53"
+        Me.Column53.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.Column53.Width = 52
         '
         'Column54
         '
         Me.Column54.HeaderText = "PSK"
         Me.Column54.Name = "Column54"
+        Me.Column54.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.Column54.Width = 52
         '
         'Column55
         '
         Me.Column55.HeaderText = "RTTY"
         Me.Column55.Name = "Column55"
+        Me.Column55.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.Column55.Width = 52
         '
         'Column56
         '
         Me.Column56.HeaderText = "SSB"
         Me.Column56.Name = "Column56"
+        Me.Column56.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.Column56.Width = 52
         '
         'Column57
         '
         Me.Column57.HeaderText = "Others"
         Me.Column57.Name = "Column57"
+        Me.Column57.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.Column57.Width = 52
         '
         'Column30
         '
         Me.Column30.HeaderText = "Total"
         Me.Column30.Name = "Column30"
+        Me.Column30.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.Column30.Width = 60
         '
         'Label1
