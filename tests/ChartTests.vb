@@ -1,4 +1,3 @@
-Imports System.Windows.Forms.DataVisualization.Charting
 
 Public Class ChartTests
 
