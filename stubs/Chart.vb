@@ -4,7 +4,6 @@
 ' the members that SummaryFT8 calls: it binds its series to the first table of a DataSet, paints
 ' them as stacked columns or stacked bars with a legend, and raises GetToolTipText over a point.
 ' Drawing styles, fonts, grids and label auto-fit settings are kept but not used.
-
 Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Enum SeriesChartType

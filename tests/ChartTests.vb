@@ -1,4 +1,3 @@
-
 Public Class ChartTests
 
     Private Shared Function Points(chart As Chart, Optional series As String = Nothing) As String
