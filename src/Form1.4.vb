@@ -279,6 +279,7 @@ Partial Public Class Form1
             dr(4) = DataGridView11.Rows(i).Cells(4).Value
             dr(5) = DataGridView11.Rows(i).Cells(5).Value
             dr(6) = DataGridView11.Rows(i).Cells(6).Value
+            dr(7) = DataGridView11.Rows(i).Cells(7).Value
             ds.Tables(0).Rows.Add(dr)
         Next
         Return ds
@@ -407,11 +408,14 @@ Partial Public Class Form1
         search2 = DataGridView2.Columns(DataGridView2.CurrentCell.ColumnIndex).HeaderCell.Value
         strTitle = DataGridView2(1, rInd).Value
 
-        ' Column 13 is the all-bands column, so the filter uses the DXCC value alone. Every other
-        ' column adds its header text as the Band value, which must match dt3's Band entries
+        ' Column 13 is the all-bands column, so the filter uses the DXCC value alone. Columns 2 to
+        ' 11 add their header text as the Band value, which must match dt3's Band entries
         ' exactly.
         If cInd = 13 Then
             strExpression = "DXCC=" & search1
+        ElseIf cInd = 12 Then
+            ' Column 12, "+", holds every band outside the ten, so no header text matches them.
+            strExpression = "DXCC ='" & search1 & "' And Band NOT IN ('160m','80m','40m','30m','20m','17m','15m','12m','10m','6m')"
         Else
             strExpression = "DXCC ='" & search1 & "' And Band= '" & search2 & "'"
         End If

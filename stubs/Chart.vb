@@ -177,10 +177,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             For Each s As Series In Series
                 s.Points.Clear()
                 For Each row As DataRow In table.Rows
-                    Dim y As Object = row(s.YValueMembers)
                     s.Points.Add(New DataPoint With {
                         .AxisLabel = row(s.XValueMember).ToString(),
-                        .YValues = {If(IsDBNull(y), 0, Convert.ToDouble(y))}})
+                        .YValues = {Convert.ToDouble(row(s.YValueMembers))}})
                 Next
             Next
             Invalidate()

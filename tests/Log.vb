@@ -22,7 +22,7 @@ Friend Module Log
 
     ''' <summary>
     ''' Fourteen QSOs over 2012 to 2023: ten FT8, of which five are confirmed by LoTW or QSL, one
-    ''' is on 2m (a "+" band) and one is split over two lines; and one each of CW, SSB, FT4 and RTTY.
+    ''' is on 2m (a "+" band) and one is split over two lines; and one each of CW, JT65, FT4 and RTTY.
     ''' </summary>
     Public Function Sample() As String
         Return Write(
@@ -34,7 +34,7 @@ Friend Module Log
             Rec("VK2AA", "20160701", "20M", "CW", "150", "30", "OC", "", LoTW),
             Rec("ZS1AA", "20170801", "15M", "FT8", "462", "38", "AF", "", Tag("eQSL_QSL_RCVD", "Y")),
             Rec("KH6AA", "20180901", "20M", "FT8", "110", "31", "OC", "HI", LoTW),
-            Rec("LU1AA", "20191001", "10M", "SSB", "100", "13", "SA"),
+            Rec("LU1AA", "20191001", "10M", "JT65", "100", "13", "SA"),
             Rec("VE3AA", "20201101", "20M", "FT4", "1", "4", "NA"),
             Rec("PY1AA", "20210101", "17M", "FT8", "108", "11", "SA"),
             Tag("CALL", "KL7AA") & "<QSO_DATE:8:D>20220315 " & Tag("TIME_ON", "120000") & Tag("BAND", "20M") & Tag("MODE", "FT8"),

@@ -82,7 +82,7 @@ Public Class MainWindowTests
                    Assert.Equal("MA,C", Cells(main.DataGridView4, RowOf(main.DataGridView4, "MA")))
                    ' Year, CW, FT4, FT8, PSK, RTTY, SSB, Others, Total; newest first after "All".
                    Assert.Equal(13, main.DataGridView11.Rows.Count)
-                   Assert.Equal("All,1,1,10,0,1,1,0,14", Cells(main.DataGridView11, 0))
+                   Assert.Equal("All,1,1,10,0,1,0,1,14", Cells(main.DataGridView11, 0))
                    Assert.Equal("2023,0,0,2,0,1,0,0,3", Cells(main.DataGridView11, 1))
                    Assert.Equal("2012,0,0,1,0,0,0,0,1", Cells(main.DataGridView11, 12))
                    Assert.StartsWith("The last QSO with K1ABC on 20m FT8 2023:03:20  14:32", main.Label1.Text)
@@ -103,7 +103,7 @@ Public Class MainWindowTests
                    Assert.Equal("05,C", Cells(main.DataGridView3, 4))
                    ' A zone first worked, then confirmed: 14 (DL on 2m, then F on 20m).
                    Assert.Equal("14,C", Cells(main.DataGridView3, 13))
-                   ' Non-FT8 QSOs (CW 150, SSB 100, FT4 001, RTTY 223) mark nothing.
+                   ' Non-FT8 QSOs (CW 150, JT65 100, FT4 001, RTTY 223) mark nothing.
                    For Each code In {"150", "100", "001", "223"}
                        Assert.Equal(code & "," & grid(1, RowOf(grid, code)).Value & ",,,,,,,,,,,,", Cells(grid, RowOf(grid, code)))
                    Next
@@ -141,6 +141,9 @@ Public Class MainWindowTests
                    Ui.Click(grid, 13, usa)
                    Assert.Equal(" 3 QSOs with K on All Band", Form2.Text)
                    Assert.Contains("W6XYZ", Enumerable.Range(0, 3).Select(Function(r) CStr(Form2.DataGridView1(1, r).Value)))
+                   Ui.Click(grid, 12, RowOf(grid, "230"))
+                   Assert.Equal(" 1 QSOs with DL on + Band", Form2.Text)
+                   Assert.Equal("2m", Form2.DataGridView1(7, 0).Value)
                    Form2.Hide()
                    Ui.Click(grid, 1, usa)
                    Ui.Click(grid, 3, usa)
