@@ -12,21 +12,17 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Enum
 
     Public Enum ChartElementType
-        [Nothing] = 0
         DataPoint = 16
     End Enum
 
     <Flags>
     Public Enum LabelAutoFitStyles
-        None = 0
         IncreaseFont = 1
         DecreaseFont = 2
     End Enum
 
     Public Enum AxisEnabled
-        Auto = 0
         [True] = 1
-        [False] = 2
     End Enum
 
     Public Class Grid
