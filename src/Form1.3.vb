@@ -20,28 +20,28 @@ Partial Public Class Form1
                 total6MCfmd = total6MCfmd + 1
             End If
             ' Each temp list is a string of entries, each followed by CR LF. For example, after
-            ' zones 5 and 14 on 6m, tempWAZ6M holds "5", CRLF, "14", CRLF and WAZ6M is 2. A zone
+            ' zones 5 and 14 on 6m, tempWAZ6M holds "05", CRLF, "14", CRLF and WAZ6M is 2. A zone
             ' counts as new when InStr finds its text nowhere in that list.
             If InStr(tempWAZ6M, strCQZone) = 0 Then
                 WAZ6M = WAZ6M + 1
                 tempWAZ6M = tempWAZ6M & strCQZone & vbCrLf
-                ' The confirmed count and list for a band grow only on the contact that first adds
-                ' the zone to that band's worked list. A later confirmed contact for a zone
-                ' already in the list never reaches this test.
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ6Mcfmd = WAZ6Mcfmd + 1
-                    tempWAZ6Mcfmd = tempWAZ6Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            ' The confirmed count and list for a band are kept apart from the worked list, so a
+            ' zone first worked unconfirmed is counted as confirmed when a later contact confirms
+            ' it on that band.
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ6Mcfmd, strCQZone) = 0 Then
+                WAZ6Mcfmd = WAZ6Mcfmd + 1
+                tempWAZ6Mcfmd = tempWAZ6Mcfmd & strCQZone & vbCrLf
             End If
             ' A blank state is never counted. Per-band states are counted for every DXCC entity,
             ' unlike the overall WAS total further down, which is limited to three codes.
             If strState <> "" And InStr(tempWAS6M, strState) = 0 Then
                 WAS6M = WAS6M + 1
                 tempWAS6M = tempWAS6M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS6Mcfmd = WAS6Mcfmd + 1
-                    tempWAS6Mcfmd = tempWAS6Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS6Mcfmd, strState) = 0 Then
+                WAS6Mcfmd = WAS6Mcfmd + 1
+                tempWAS6Mcfmd = tempWAS6Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand = "10m" Then
             total10M = total10M + 1
@@ -51,18 +51,18 @@ Partial Public Class Form1
             If InStr(tempWAZ10M, strCQZone) = 0 Then
                 WAZ10M = WAZ10M + 1
                 tempWAZ10M = tempWAZ10M & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ10Mcfmd = WAZ10Mcfmd + 1
-                    tempWAZ10Mcfmd = tempWAZ10Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ10Mcfmd, strCQZone) = 0 Then
+                WAZ10Mcfmd = WAZ10Mcfmd + 1
+                tempWAZ10Mcfmd = tempWAZ10Mcfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWAS10M, strState) = 0 Then
                 WAS10M = WAS10M + 1
                 tempWAS10M = tempWAS10M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS10Mcfmd = WAS10Mcfmd + 1
-                    tempWAS10Mcfmd = tempWAS10Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS10Mcfmd, strState) = 0 Then
+                WAS10Mcfmd = WAS10Mcfmd + 1
+                tempWAS10Mcfmd = tempWAS10Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand = "12m" Then
             total12M = total12M + 1
@@ -72,18 +72,18 @@ Partial Public Class Form1
             If InStr(tempWAZ12M, strCQZone) = 0 Then
                 WAZ12M = WAZ12M + 1
                 tempWAZ12M = tempWAZ12M & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ12Mcfmd = WAZ12Mcfmd + 1
-                    tempWAZ12Mcfmd = tempWAZ12Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ12Mcfmd, strCQZone) = 0 Then
+                WAZ12Mcfmd = WAZ12Mcfmd + 1
+                tempWAZ12Mcfmd = tempWAZ12Mcfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWAS12M, strState) = 0 Then
                 WAS12M = WAS12M + 1
                 tempWAS12M = tempWAS12M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS12Mcfmd = WAS12Mcfmd + 1
-                    tempWAS12Mcfmd = tempWAS12Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS12Mcfmd, strState) = 0 Then
+                WAS12Mcfmd = WAS12Mcfmd + 1
+                tempWAS12Mcfmd = tempWAS12Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand = "15m" Then
             total15M = total15M + 1
@@ -93,18 +93,18 @@ Partial Public Class Form1
             If InStr(tempWAZ15M, strCQZone) = 0 Then
                 WAZ15M = WAZ15M + 1
                 tempWAZ15M = tempWAZ15M & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ15Mcfmd = WAZ15Mcfmd + 1
-                    tempWAZ15Mcfmd = tempWAZ15Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ15Mcfmd, strCQZone) = 0 Then
+                WAZ15Mcfmd = WAZ15Mcfmd + 1
+                tempWAZ15Mcfmd = tempWAZ15Mcfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWAS15M, strState) = 0 Then
                 WAS15M = WAS15M + 1
                 tempWAS15M = tempWAS15M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS15Mcfmd = WAS15Mcfmd + 1
-                    tempWAS15Mcfmd = tempWAS15Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS15Mcfmd, strState) = 0 Then
+                WAS15Mcfmd = WAS15Mcfmd + 1
+                tempWAS15Mcfmd = tempWAS15Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand = "17m" Then
             total17M = total17M + 1
@@ -114,18 +114,18 @@ Partial Public Class Form1
             If InStr(tempWAZ17M, strCQZone) = 0 Then
                 WAZ17M = WAZ17M + 1
                 tempWAZ17M = tempWAZ17M & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ17Mcfmd = WAZ17Mcfmd + 1
-                    tempWAZ17Mcfmd = tempWAZ17Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ17Mcfmd, strCQZone) = 0 Then
+                WAZ17Mcfmd = WAZ17Mcfmd + 1
+                tempWAZ17Mcfmd = tempWAZ17Mcfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWAS17M, strState) = 0 Then
                 WAS17M = WAS17M + 1
                 tempWAS17M = tempWAS17M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS17Mcfmd = WAS17Mcfmd + 1
-                    tempWAS17Mcfmd = tempWAS17Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS17Mcfmd, strState) = 0 Then
+                WAS17Mcfmd = WAS17Mcfmd + 1
+                tempWAS17Mcfmd = tempWAS17Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand = "20m" Then
             total20M = total20M + 1
@@ -135,18 +135,18 @@ Partial Public Class Form1
             If InStr(tempWAZ20M, strCQZone) = 0 Then
                 WAZ20M = WAZ20M + 1
                 tempWAZ20M = tempWAZ20M & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ20Mcfmd = WAZ20Mcfmd + 1
-                    tempWAZ20Mcfmd = tempWAZ20Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ20Mcfmd, strCQZone) = 0 Then
+                WAZ20Mcfmd = WAZ20Mcfmd + 1
+                tempWAZ20Mcfmd = tempWAZ20Mcfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWAS20M, strState) = 0 Then
                 WAS20M = WAS20M + 1
                 tempWAS20M = tempWAS20M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS20Mcfmd = WAS20Mcfmd + 1
-                    tempWAS20Mcfmd = tempWAS20Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS20Mcfmd, strState) = 0 Then
+                WAS20Mcfmd = WAS20Mcfmd + 1
+                tempWAS20Mcfmd = tempWAS20Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand = "30m" Then
             total30M = total30M + 1
@@ -156,18 +156,18 @@ Partial Public Class Form1
             If InStr(tempWAZ30M, strCQZone) = 0 Then
                 WAZ30M = WAZ30M + 1
                 tempWAZ30M = tempWAZ30M & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ30Mcfmd = WAZ30Mcfmd + 1
-                    tempWAZ30Mcfmd = tempWAZ30Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ30Mcfmd, strCQZone) = 0 Then
+                WAZ30Mcfmd = WAZ30Mcfmd + 1
+                tempWAZ30Mcfmd = tempWAZ30Mcfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWAS30M, strState) = 0 Then
                 WAS30M = WAS30M + 1
                 tempWAS30M = tempWAS30M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS30Mcfmd = WAS30Mcfmd + 1
-                    tempWAS30Mcfmd = tempWAS30Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS30Mcfmd, strState) = 0 Then
+                WAS30Mcfmd = WAS30Mcfmd + 1
+                tempWAS30Mcfmd = tempWAS30Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand = "40m" Then
             total40M = total40M + 1
@@ -177,18 +177,18 @@ Partial Public Class Form1
             If InStr(tempWAZ40M, strCQZone) = 0 Then
                 WAZ40M = WAZ40M + 1
                 tempWAZ40M = tempWAZ40M & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ40Mcfmd = WAZ40Mcfmd + 1
-                    tempWAZ40Mcfmd = tempWAZ40Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ40Mcfmd, strCQZone) = 0 Then
+                WAZ40Mcfmd = WAZ40Mcfmd + 1
+                tempWAZ40Mcfmd = tempWAZ40Mcfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWAS40M, strState) = 0 Then
                 WAS40M = WAS40M + 1
                 tempWAS40M = tempWAS40M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS40Mcfmd = WAS40Mcfmd + 1
-                    tempWAS40Mcfmd = tempWAS40Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS40Mcfmd, strState) = 0 Then
+                WAS40Mcfmd = WAS40Mcfmd + 1
+                tempWAS40Mcfmd = tempWAS40Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand = "80m" Then
             total80M = total80M + 1
@@ -198,18 +198,18 @@ Partial Public Class Form1
             If InStr(tempWAZ80M, strCQZone) = 0 Then
                 WAZ80M = WAZ80M + 1
                 tempWAZ80M = tempWAZ80M & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ80Mcfmd = WAZ80Mcfmd + 1
-                    tempWAZ80Mcfmd = tempWAZ80Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ80Mcfmd, strCQZone) = 0 Then
+                WAZ80Mcfmd = WAZ80Mcfmd + 1
+                tempWAZ80Mcfmd = tempWAZ80Mcfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWAS80M, strState) = 0 Then
                 WAS80M = WAS80M + 1
                 tempWAS80M = tempWAS80M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS80Mcfmd = WAS80Mcfmd + 1
-                    tempWAS80Mcfmd = tempWAS80Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS80Mcfmd, strState) = 0 Then
+                WAS80Mcfmd = WAS80Mcfmd + 1
+                tempWAS80Mcfmd = tempWAS80Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand = "160m" Then
             total160M = total160M + 1
@@ -219,18 +219,18 @@ Partial Public Class Form1
             If InStr(tempWAZ160M, strCQZone) = 0 Then
                 WAZ160M = WAZ160M + 1
                 tempWAZ160M = tempWAZ160M & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZ160Mcfmd = WAZ160Mcfmd + 1
-                    tempWAZ160Mcfmd = tempWAZ160Mcfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZ160Mcfmd, strCQZone) = 0 Then
+                WAZ160Mcfmd = WAZ160Mcfmd + 1
+                tempWAZ160Mcfmd = tempWAZ160Mcfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWAS160M, strState) = 0 Then
                 WAS160M = WAS160M + 1
                 tempWAS160M = tempWAS160M & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAS160Mcfmd = WAS160Mcfmd + 1
-                    tempWAS160Mcfmd = tempWAS160Mcfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWAS160Mcfmd, strState) = 0 Then
+                WAS160Mcfmd = WAS160Mcfmd + 1
+                tempWAS160Mcfmd = tempWAS160Mcfmd & strState & vbCrLf
             End If
         ElseIf strBand <> "6m" And
             strBand <> "10m" And
@@ -247,18 +247,18 @@ Partial Public Class Form1
             If InStr(tempWAZOthers, strCQZone) = 0 Then
                 WAZOthers = WAZOthers + 1
                 tempWAZOthers = tempWAZOthers & strCQZone & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WAZOthersCfmd = WAZOthersCfmd + 1
-                    tempWAZOthersCfmd = tempWAZOthersCfmd & strCQZone & vbCrLf
-                End If
+            End If
+            If (strLOTW = "C" Or strQSL = "C") And InStr(tempWAZOthersCfmd, strCQZone) = 0 Then
+                WAZOthersCfmd = WAZOthersCfmd + 1
+                tempWAZOthersCfmd = tempWAZOthersCfmd & strCQZone & vbCrLf
             End If
             If strState <> "" And InStr(tempWASOthers, strState) = 0 Then
                 WASOthers = WASOthers + 1
                 tempWASOthers = tempWASOthers & strState & vbCrLf
-                If strLOTW = "C" Or strQSL = "C" Then
-                    WASOthersCfmd = WASOthersCfmd + 1
-                    tempWASOthersCfmd = tempWASOthersCfmd & strState & vbCrLf
-                End If
+            End If
+            If strState <> "" And (strLOTW = "C" Or strQSL = "C") And InStr(tempWASOthersCfmd, strState) = 0 Then
+                WASOthersCfmd = WASOthersCfmd + 1
+                tempWASOthersCfmd = tempWASOthersCfmd & strState & vbCrLf
             End If
         End If
 
@@ -380,7 +380,7 @@ Partial Public Class Form1
 
         ' The overall zone list is kept apart from the per-band lists and from tempWAZCfmd. A zone
         ' first worked unconfirmed is therefore still counted as confirmed when a later contact
-        ' confirms it, unlike the per-band confirmed counts.
+        ' confirms it.
         If InStr(tempWAZ, strCQZone) = 0 Then
             tempWAZ = tempWAZ & strCQZone & vbCrLf
             totalWAZ = totalWAZ + 1

@@ -114,6 +114,13 @@ Public Class MainWindowTests
                    Assert.Equal("C", grid(6, RowOf(grid, "006")).Value)
                    Assert.Equal("AK,C", Cells(main.DataGridView4, RowOf(main.DataGridView4, "AK")))
                End Sub)
+        ' A zone and a state first worked, then confirmed on the same band, count as confirmed there.
+        Ui.Run(Sub(ui)
+                   Dim main = Ui.Start(Log.Write(Log.Rec("W1AW", "20210101", "40M", "FT8", "291", "5", "NA", "MA"),
+                                                 Log.Rec("W1AW", "20210201", "40M", "FT8", "291", "5", "NA", "MA", Log.LoTW)))
+                   Assert.Equal("WAZ (C),0,0,1,0,0,0,0,0,0,0,0,1", Cells(main.DataGridView1, 5))
+                   Assert.Equal("WAS (C),0,0,1,0,0,0,0,0,0,0,0,1", Cells(main.DataGridView1, 7))
+               End Sub)
     End Sub
 
     <Fact>
