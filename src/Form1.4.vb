@@ -266,9 +266,9 @@ Partial Public Class Form1
         ds.Tables.Add(dt)
         ' i here is the form-level field, not a local; ShowResult and the click handlers use it
         ' too. Walking from spanYear down to 1 reads the descending-sorted year grid bottom-up, so
-        ' the years run oldest to newest along the X axis and row 0 is never read. Example: rows
-        ' 2023, 2022 and 2021 give spanYear 2, so i takes 2 then 1 and the chart gets 2021 and
-        ' 2022.
+        ' the years run oldest to newest along the X axis and row 0, the "All" row, is never read.
+        ' Example: rows All, 2023, 2022 and 2021 give spanYear 3, so i takes 3, 2 then 1 and the
+        ' chart gets 2021, 2022 and 2023.
         For i = spanYear To 1 Step -1
             Dim dr As DataRow
             dr = ds.Tables(0).NewRow
@@ -469,6 +469,8 @@ Partial Public Class Form1
 
     Private Sub DataGridView3_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView3.CellClick
 
+        ' A header click reports row -1 and has no data cell to list.
+        If e.RowIndex = -1 Then Exit Sub
         Dim strExpression As String
         Dim RowArray As DataRow()
 

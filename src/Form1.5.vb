@@ -10,6 +10,8 @@ Partial Public Class Form1
         Dim expression As String
         Dim foundRows As DataRow()
         Dim ind1, iind As Integer
+        ' A header click reports row -1 and has no data cell to list.
+        If e.RowIndex = -1 Then Return
         If Form2.DataGridView1.Rows.Count > 0 Then
             ' The loop bound is fixed at the start, so taking row 0 each pass removes all rows but
             ' the last one.
