@@ -100,9 +100,10 @@ Partial Public Class Form1
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
         If CheckBox1.Checked = True Then
-            ' When checked, the span is 9. Otherwise it is one less than DataGridView11's row
-            ' count.
+            ' When checked, the span is 9, or fewer when the grid holds fewer years. Otherwise it
+            ' is one less than DataGridView11's row count.
             spanYear = 9
+            If spanYear > DataGridView11.Rows.Count - 1 Then spanYear = DataGridView11.Rows.Count - 1
         Else
             spanYear = DataGridView11.Rows.Count - 1
         End If

@@ -51,6 +51,13 @@ Public Class ChartTests
                    main.CheckBox1.Checked = False
                    Assert.Equal(12, Form4.Chart1.Series("CW").Points.Count)
                End Sub)
+        ' A log of fewer than nine years charts the years it has.
+        Ui.Run(Sub(ui)
+                   Dim main = Ui.Start(Log.Write(Log.Rec("K1ABC", "20220301", "20M", "FT8", "291", "5", "NA"),
+                                                 Log.Rec("K1ABC", "20230301", "20M", "CW", "291", "5", "NA")))
+                   main.CheckBox1.Checked = True
+                   Assert.Equal("CW:2022=0,2023=1", Points(Form4.Chart1, "CW"))
+               End Sub)
     End Sub
 
     <Fact>
