@@ -4,12 +4,10 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     Private Sub DataGridView4_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView4.CellClick
         Dim expression As String
         Dim foundRows As DataRow()
-        Dim ind1, iind As Integer
+        Dim c, d As Integer
         ' A header click reports row -1 and has no data cell to list.
         If e.RowIndex = -1 Then Return
         If Form2.DataGridView1.Rows.Count > 0 Then
@@ -33,14 +31,14 @@ Partial Public Class Form1
         ' Rows are filled at indexes 0 to n-1, which assumes the clearing above left no filled
         ' rows ahead of them.
         Form2.DataGridView1.Rows.Add(foundRows.Length)
-        For ind1 = 0 To foundRows.Length - 1
+        For c = 0 To foundRows.Length - 1
             ' The first 12 columns are copied, so both dt and Form2's grid need at least 12
             ' columns.
-            For iind = 0 To 11
-                Form2.DataGridView1.Rows(ind1).Cells(iind).Value = foundRows(ind1)(iind)
+            For d = 0 To 11
+                Form2.DataGridView1.Rows(c).Cells(d).Value = foundRows(c)(d)
 
-            Next iind
-        Next ind1
+            Next d
+        Next c
         Form2.Show()
         Form2.DataGridView1.ClearSelection()
         ' Each row gets 16 pixels plus 30, capped at 300. For example, 10 rows give 190 and 17
@@ -69,10 +67,9 @@ Partial Public Class Form1
     Private Sub DataGridView1_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
         If e.RowIndex < 0 Then Return
         Clipboard.SetDataObject(DataGridView1.GetClipboardContent()) ' this will copy all the the selected cells
-        Dim y = MsgBox("Copied In Clipboard")
-        ' MsgBox returns 1 when its only OK button is pressed, so the selection is cleared after
-        ' the copy.
-        If y = 1 Then
+        ' MsgBox returns Ok when its only button is pressed, so the selection is cleared after the
+        ' copy.
+        If MsgBox("Copied In Clipboard") = MsgBoxResult.Ok Then
             DataGridView1.ClearSelection()
             Exit Sub
         End If

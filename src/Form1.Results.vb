@@ -206,7 +206,7 @@ Partial Public Class Form1
             Form4.Chart1.Series(seriesName).ChartType = DataVisualization.Charting.SeriesChartType.StackedColumn
             Form4.Chart1.Series(seriesName).Label = ""
             Form4.Chart1.Series(seriesName).Font = New Font("Arial", 8, FontStyle.Bold)
-            Form4.Chart1.Series(seriesName).XValueMember = ds.Tables(0).Columns(0).ColumnName.ToString()
+            Form4.Chart1.Series(seriesName).XValueMember = ds.Tables(0).Columns(0).ColumnName
             Form4.Chart1.ChartAreas(0).AxisX.MajorGrid.Enabled = False
             Form4.Chart1.ChartAreas(0).AxisX.MinorGrid.Enabled = False
             Form4.Chart1.Series(seriesName).YValueMembers = seriesName
@@ -295,7 +295,7 @@ Partial Public Class Form1
             Dim seriesName As String = ds.Tables(0).Columns(Count).ColumnName
             Chart3.Series.Add(seriesName)
             Chart3.Series(seriesName).ChartType = DataVisualization.Charting.SeriesChartType.StackedBar
-            Chart3.Series(seriesName).XValueMember = ds.Tables(0).Columns(0).ColumnName.ToString()
+            Chart3.Series(seriesName).XValueMember = ds.Tables(0).Columns(0).ColumnName
             Chart3.Series(seriesName).YValueMembers = seriesName
         Next
 
@@ -343,7 +343,7 @@ Partial Public Class Form1
             Dim seriesName As String = ds.Tables(0).Columns(Count).ColumnName
             Chart1.Series.Add(seriesName)
             Chart1.Series(seriesName).ChartType = DataVisualization.Charting.SeriesChartType.StackedBar
-            Chart1.Series(seriesName).XValueMember = ds.Tables(0).Columns(0).ColumnName.ToString()
+            Chart1.Series(seriesName).XValueMember = ds.Tables(0).Columns(0).ColumnName
             Chart1.Series(seriesName).YValueMembers = seriesName
         Next
 
