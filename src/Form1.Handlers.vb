@@ -27,13 +27,13 @@ Partial Public Class Form1
         strTitle = DataGridView4.Item(0, rInd).Value
         ' Single quotes are doubled for the Select filter, so O'Brien becomes State='O''Brien'.
         expression = "State='" + search1.Replace("'", "''") + "'"
-        foundRows = dt.Select(expression)
+        foundRows = dtStateQSO.Select(expression)
         ' Rows are filled at indexes 0 to n-1, which assumes the clearing above left no filled
         ' rows ahead of them.
         Form2.DataGridView1.Rows.Add(foundRows.Length)
         For c = 0 To foundRows.Length - 1
-            ' The first 12 columns are copied, so both dt and Form2's grid need at least 12
-            ' columns.
+            ' The first 12 columns are copied, so both dtStateQSO and Form2's grid need at least
+            ' 12 columns.
             For d = 0 To 11
                 Form2.DataGridView1.Rows(c).Cells(d).Value = foundRows(c)(d)
 

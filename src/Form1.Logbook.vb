@@ -3,14 +3,14 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' dt through dt4 share one 12-column layout. Their column order must match the argument order
-    ''' of the Rows.Add calls in Check.
+    ''' dtStateQSO, dt2, dtFT8QSO and dt4 share one 12-column layout. Their column order must match
+    ''' the argument order of the Rows.Add calls in Check.
     ''' </summary>
-    Dim dt As New DataTable
+    Dim dtStateQSO As New DataTable
     Dim dt2 As New DataTable
-    Dim dt3 As New DataTable
+    Dim dtFT8QSO As New DataTable
     Dim dt4 As New DataTable
-    Dim dt5 As New DataTable
+    Dim dtYearMode As New DataTable
 
     Public Sub New()
         InitializeComponent()
@@ -21,18 +21,18 @@ Partial Public Class Form1
     ''' logbook named in TextBox1.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dt.Columns.Add("QSO Date Time")
-        dt.Columns.Add("Call")
-        dt.Columns.Add("DXCC")
-        dt.Columns.Add("CQZ")
-        dt.Columns.Add("CONT")
-        dt.Columns.Add("State")
-        dt.Columns.Add("Grid")
-        dt.Columns.Add("Band")
-        dt.Columns.Add("Mode")
-        dt.Columns.Add("QSL")
-        dt.Columns.Add("LoTW")
-        dt.Columns.Add("County")
+        dtStateQSO.Columns.Add("QSO Date Time")
+        dtStateQSO.Columns.Add("Call")
+        dtStateQSO.Columns.Add("DXCC")
+        dtStateQSO.Columns.Add("CQZ")
+        dtStateQSO.Columns.Add("CONT")
+        dtStateQSO.Columns.Add("State")
+        dtStateQSO.Columns.Add("Grid")
+        dtStateQSO.Columns.Add("Band")
+        dtStateQSO.Columns.Add("Mode")
+        dtStateQSO.Columns.Add("QSL")
+        dtStateQSO.Columns.Add("LoTW")
+        dtStateQSO.Columns.Add("County")
         dt2.Columns.Add("QSO Date Time")
         dt2.Columns.Add("Call")
         dt2.Columns.Add("DXCC")
@@ -45,18 +45,18 @@ Partial Public Class Form1
         dt2.Columns.Add("QSL")
         dt2.Columns.Add("LoTW")
         dt2.Columns.Add("County")
-        dt3.Columns.Add("QSO Date Time")
-        dt3.Columns.Add("Call")
-        dt3.Columns.Add("DXCC")
-        dt3.Columns.Add("CQZ")
-        dt3.Columns.Add("CONT")
-        dt3.Columns.Add("State")
-        dt3.Columns.Add("Grid")
-        dt3.Columns.Add("Band")
-        dt3.Columns.Add("Mode")
-        dt3.Columns.Add("QSL")
-        dt3.Columns.Add("LoTW")
-        dt3.Columns.Add("County")
+        dtFT8QSO.Columns.Add("QSO Date Time")
+        dtFT8QSO.Columns.Add("Call")
+        dtFT8QSO.Columns.Add("DXCC")
+        dtFT8QSO.Columns.Add("CQZ")
+        dtFT8QSO.Columns.Add("CONT")
+        dtFT8QSO.Columns.Add("State")
+        dtFT8QSO.Columns.Add("Grid")
+        dtFT8QSO.Columns.Add("Band")
+        dtFT8QSO.Columns.Add("Mode")
+        dtFT8QSO.Columns.Add("QSL")
+        dtFT8QSO.Columns.Add("LoTW")
+        dtFT8QSO.Columns.Add("County")
         dt4.Columns.Add("QSO Date Time")
         dt4.Columns.Add("Call")
         dt4.Columns.Add("DXCC")
@@ -71,15 +71,15 @@ Partial Public Class Form1
         dt4.Columns.Add("County")
         ' The column order must match the Rows.Add calls for yearly and "All" rows: Year, CW, FT4,
         ' FT8, PSK, RTTY, SSB, Others, Total.
-        dt5.Columns.Add("Year")
-        dt5.Columns.Add("CW")
-        dt5.Columns.Add("FT4")
-        dt5.Columns.Add("FT8")
-        dt5.Columns.Add("PSK")
-        dt5.Columns.Add("RTTY")
-        dt5.Columns.Add("SSB")
-        dt5.Columns.Add("Others")
-        dt5.Columns.Add("Total")
+        dtYearMode.Columns.Add("Year")
+        dtYearMode.Columns.Add("CW")
+        dtYearMode.Columns.Add("FT4")
+        dtYearMode.Columns.Add("FT8")
+        dtYearMode.Columns.Add("PSK")
+        dtYearMode.Columns.Add("RTTY")
+        dtYearMode.Columns.Add("SSB")
+        dtYearMode.Columns.Add("Others")
+        dtYearMode.Columns.Add("Total")
         With DataGridView1
             ' Column 0 of these eight rows holds fixed labels, indexed 0 to 7.
             .Rows.Add(8)
@@ -164,8 +164,8 @@ Partial Public Class Form1
         Else
             Call Check()
             switch = False
-            ' Check fills dt5, which ShowResult needs, only when it could open the logbook.
-            If dt5.Rows.Count > 0 Then Call ShowResult()
+            ' Check fills dtYearMode, which ShowResult needs, only when it could open the logbook.
+            If dtYearMode.Rows.Count > 0 Then Call ShowResult()
         End If
     End Sub
     ''' <summary>
@@ -298,7 +298,7 @@ Partial Public Class Form1
                                 ' The finished year must be written before the counters are reset.
                                 ' The reset sets numYear to 0 and then counts the current record
                                 ' as the first of the new year.
-                                dt5.Rows.Add(tempYear, numYearCW, numYearFT4, numYearFT8, numYearPSK, numYearRTTY, numYearSSB, numYearOthers, numYear)
+                                dtYearMode.Rows.Add(tempYear, numYearCW, numYearFT4, numYearFT8, numYearPSK, numYearRTTY, numYearSSB, numYearOthers, numYear)
                                 tempYear = strYear
                                 numYear = 0
                                 numYearFT4 = 0
@@ -357,24 +357,25 @@ Partial Public Class Form1
                         ElseIf lenDXCC = 2 Then
                             strDXCC = "0" + strDXCC
                         End If
-                        ' Only FT8 records fill dt and dt3, update the continent and band tallies,
-                        ' and call Check_2. All other modes only add to the per-mode totals.
+                        ' Only FT8 records fill dtStateQSO and dtFT8QSO, update the continent and
+                        ' band tallies, and call CheckFT8QSO. All other modes only add to the
+                        ' per-mode totals.
                         If strMode = "FT8" Then
                             totalFT8 = totalFT8 + 1
                             strState = ""
-                            ' A row is added to dt only for these three DXCC codes and only when a
-                            ' two-character STATE tag is present. strState is cleared first, so
-                            ' every other record reaches dt3 with an empty state.
+                            ' A row is added to dtStateQSO only for these three DXCC codes and only
+                            ' when a two-character STATE tag is present. strState is cleared first,
+                            ' so every other record reaches dtFT8QSO with an empty state.
                             If strDXCC = "110" Or strDXCC = "006" Or strDXCC = "291" Then
                                 If posState <> 0 Then
                                     strState = Mid(strLine, posState + 9, 2)
                                     strState = UCase(strState)
                                     strCNTY = ""
-                                    dt.Rows.Add(strDate, strCall, strDXCC, strCQZone, strCont, strState, strGrid, strBand, strMode, strQSL, strLOTW, strCNTY)
+                                    dtStateQSO.Rows.Add(strDate, strCall, strDXCC, strCQZone, strCont, strState, strGrid, strBand, strMode, strQSL, strLOTW, strCNTY)
                                 End If
                             End If
                             strCNTY = ""
-                            dt3.Rows.Add(strDate, strCall, strDXCC, strCQZone, strCont, strState, strGrid, strBand, strMode, strQSL, strLOTW, strCNTY)
+                            dtFT8QSO.Rows.Add(strDate, strCall, strDXCC, strCQZone, strCont, strState, strGrid, strBand, strMode, strQSL, strLOTW, strCNTY)
                             If posQSLSDate <> 0 Then
                                 lenQSLSDate = Val(Mid(strLine, posQSLSDate + 10, 1))
                                 strQSLSDate = Mid(strLine, posQSLSDate + 12, lenQSLSDate)
@@ -416,7 +417,7 @@ Partial Public Class Form1
                             End If
                             ' Called once per counted FT8 record, after every field for that
                             ' record has been set.
-                            Call Check_2()
+                            Call CheckFT8QSO()
                         Else
                             If strMode = "RTTY" Then
                                 totalRTTY = totalRTTY + 1
@@ -440,8 +441,8 @@ Partial Public Class Form1
         ' This writes the last open year group, because the loop only writes a group when a later
         ' year appears. On a log with no counted records, this row has an empty year and all
         ' zeros.
-        dt5.Rows.Add(tempYear, numYearCW, numYearFT4, numYearFT8, numYearPSK, numYearRTTY, numYearSSB, numYearOthers, numYear)
-        dt5.Rows.Add("All", totalCW, totalFT4, totalFT8, totalPSK, totalRTTY, totalSSB, totalOtherMode, totalAll)
+        dtYearMode.Rows.Add(tempYear, numYearCW, numYearFT4, numYearFT8, numYearPSK, numYearRTTY, numYearSSB, numYearOthers, numYear)
+        dtYearMode.Rows.Add("All", totalCW, totalFT4, totalFT8, totalPSK, totalRTTY, totalSSB, totalOtherMode, totalAll)
         Text = Text & "   " & Str(totalAll) & " QSOs checked in " & FileTitle
         ' Uses whatever field values the last parsed record left behind.
         Label1.Text = "The last QSO with " & strCall & " on " & strBand & " " & strMode & " " & strDate _

@@ -5,8 +5,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Fills the summary grid from the band, zone and state totals, counts worked and confirmed
-    ''' entities from grid 2, loads the yearly mode grid from dt5, then rebuilds the three charts.
-    ''' The totals and dt5 must be ready before it runs.
+    ''' entities from grid 2, loads the yearly mode grid from dtYearMode, then rebuilds the three
+    ''' charts. The totals and dtYearMode must be ready before it runs.
     ''' </summary>
     Private Sub ShowResult()
 
@@ -156,19 +156,19 @@ Partial Public Class Form1
         DataGridView3.ClearSelection()
         DataGridView4.ClearSelection()
 
-        For i = 0 To dt5.Rows.Count - 1
+        For i = 0 To dtYearMode.Rows.Count - 1
             ' Rows(i) is the row just added only when the grid held no data rows on entry.
             ' Leftover rows would be written to by index instead.
             DataGridView11.Rows.Add()
-            DataGridView11.Rows(i).Cells(0).Value = dt5.Rows(i).Item("year")
-            DataGridView11.Rows(i).Cells(1).Value = dt5.Rows(i).Item("cw")
-            DataGridView11.Rows(i).Cells(2).Value = dt5.Rows(i).Item("ft4")
-            DataGridView11.Rows(i).Cells(3).Value = dt5.Rows(i).Item("ft8")
-            DataGridView11.Rows(i).Cells(4).Value = dt5.Rows(i).Item("psk")
-            DataGridView11.Rows(i).Cells(5).Value = dt5.Rows(i).Item("rtty")
-            DataGridView11.Rows(i).Cells(6).Value = dt5.Rows(i).Item("ssb")
-            DataGridView11.Rows(i).Cells(7).Value = dt5.Rows(i).Item("others")
-            DataGridView11.Rows(i).Cells(8).Value = dt5.Rows(i).Item("total")
+            DataGridView11.Rows(i).Cells(0).Value = dtYearMode.Rows(i).Item("year")
+            DataGridView11.Rows(i).Cells(1).Value = dtYearMode.Rows(i).Item("cw")
+            DataGridView11.Rows(i).Cells(2).Value = dtYearMode.Rows(i).Item("ft4")
+            DataGridView11.Rows(i).Cells(3).Value = dtYearMode.Rows(i).Item("ft8")
+            DataGridView11.Rows(i).Cells(4).Value = dtYearMode.Rows(i).Item("psk")
+            DataGridView11.Rows(i).Cells(5).Value = dtYearMode.Rows(i).Item("rtty")
+            DataGridView11.Rows(i).Cells(6).Value = dtYearMode.Rows(i).Item("ssb")
+            DataGridView11.Rows(i).Cells(7).Value = dtYearMode.Rows(i).Item("others")
+            DataGridView11.Rows(i).Cells(8).Value = dtYearMode.Rows(i).Item("total")
         Next
         ' Sorts descending by the year in column 0. GetData_5 and GetData_1 index rows by this
         ' order, so the sort must happen before the charts are built.
@@ -409,7 +409,7 @@ Partial Public Class Form1
         strTitle = DataGridView2(1, rInd).Value
 
         ' Column 13 is the all-bands column, so the filter uses the DXCC value alone. Columns 2 to
-        ' 11 add their header text as the Band value, which must match dt3's Band entries
+        ' 11 add their header text as the Band value, which must match dtFT8QSO's Band entries
         ' exactly.
         If cInd = 13 Then
             strExpression = "DXCC=" & search1
@@ -420,11 +420,11 @@ Partial Public Class Form1
             strExpression = "DXCC ='" & search1 & "' And Band= '" & search2 & "'"
         End If
 
-        RowArray = dt3.Select(strExpression)
+        RowArray = dtFT8QSO.Select(strExpression)
 
         ' Rows.Add with a count below 1 throws, so this relies on the filter matching at least one
-        ' row. The first 12 columns of each match are copied, so both dt3 and Form2's grid need at
-        ' least that many.
+        ' row. The first 12 columns of each match are copied, so both dtFT8QSO and Form2's grid need
+        ' at least that many.
         Form2.DataGridView1.Rows.Add(RowArray.Length)
         For c As Integer = 0 To RowArray.Length - 1
             For d As Integer = 0 To 11
@@ -492,7 +492,7 @@ Partial Public Class Form1
 
         strExpression = "CQZ=" & search1
 
-        RowArray = dt3.Select(strExpression)
+        RowArray = dtFT8QSO.Select(strExpression)
 
         Form2.DataGridView1.Rows.Add(RowArray.Length)
         For c As Integer = 0 To RowArray.Length - 1

@@ -7,7 +7,7 @@ Partial Public Class Form1
     ''' totals, so counters and temp lists have to be cleared before another log is summarized, and
     ''' each contact passed only once.
     ''' </summary>
-    Private Sub Check_2()
+    Private Sub CheckFT8QSO()
 
         ' Band text is matched exactly. Anything other than these ten strings, including blank or
         ' differently cased band text, goes to the Others counters, which track zones and states
