@@ -20,7 +20,7 @@ Partial Public Class Form1
         total12MCfmdEQSL = 0
         total10MCfmdEQSL = 0
         total6MCfmdEQSL = 0
-        totalqsoothersCfmdEQSL = 0
+        totalQSOOthersCfmdEQSL = 0
 
         ' Rows 2 and 3 are tallies built by adding 1 per cell below. They must start at zero, or a
         ' second call of ShowResult would add onto the old counts.

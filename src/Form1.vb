@@ -138,7 +138,7 @@ Partial Public Class Form1
     Dim totalQSO160M As Integer
     Dim totalQSO160MCfmd As Integer
     Dim totalQSOOthers As Integer
-    Dim totalqsoothersCfmdEQSL As Integer
+    Dim totalQSOOthersCfmdEQSL As Integer
     Dim totalQSOOthersCfmd As Integer
 
     Dim totalDXCC As Integer
